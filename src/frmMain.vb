@@ -230,7 +230,7 @@ Public Class frmMain
 
             Cursor.Current = Cursors.WaitCursor
 
-            If (strORCA_HOST <> "ap-proxy.orca-ng.org" AndAlso
+            If Not (strORCA_HOST <> "ap-proxy.orca-ng.org" AndAlso
                 strORCA_HOST <> "sms.orca-ng.org" AndAlso
                 strORCA_HOST <> "sms.orca.orcamo.jp/rpc/" AndAlso
                 strORCA_HOST <> "ap-proxy.glorca.orcamo.jp" AndAlso
@@ -364,7 +364,7 @@ Public Class frmMain
             '取得対象年月の取得
             strGetMonth = txtSMonth.Text.Substring(0, 7).Replace("/", "-")
 
-            If (strORCA_HOST <> "ap-proxy.orca-ng.org" AndAlso
+            If Not (strORCA_HOST <> "ap-proxy.orca-ng.org" AndAlso
             strORCA_HOST <> "sms.orca-ng.org" AndAlso
             strORCA_HOST <> "sms.orca.orcamo.jp/rpc/" AndAlso
             strORCA_HOST <> "ap-proxy.glorca.orcamo.jp" AndAlso
@@ -411,7 +411,7 @@ Public Class frmMain
 
         Try
 
-            If (strORCA_HOST <> "ap-proxy.orca-ng.org" AndAlso
+            If Not (strORCA_HOST <> "ap-proxy.orca-ng.org" AndAlso
                 strORCA_HOST <> "sms.orca-ng.org" AndAlso
                 strORCA_HOST <> "sms.orca.orcamo.jp/rpc/" AndAlso
                 strORCA_HOST <> "ap-proxy.glorca.orcamo.jp" AndAlso
@@ -484,7 +484,7 @@ Public Class frmMain
             '取得対象年月の取得
             strGetMonth = txtSMonth.Text.Substring(0, 7).Replace("/", "-")
 
-            If (strORCA_HOST <> "ap-proxy.orca-ng.org" AndAlso
+            If Not (strORCA_HOST <> "ap-proxy.orca-ng.org" AndAlso
                 strORCA_HOST <> "sms.orca-ng.org" AndAlso
                 strORCA_HOST <> "sms.orca.orcamo.jp/rpc/" AndAlso
                 strORCA_HOST <> "ap-proxy.glorca.orcamo.jp" AndAlso
@@ -541,7 +541,7 @@ Public Class frmMain
             '取得対象年月の取得
             strGetMonth = txtSMonth.Text.Substring(0, 7).Replace("/", "-")
 
-            If (strORCA_HOST <> "ap-proxy.orca-ng.org" AndAlso
+            If Not (strORCA_HOST <> "ap-proxy.orca-ng.org" AndAlso
                 strORCA_HOST <> "sms.orca-ng.org" AndAlso
                 strORCA_HOST <> "sms.orca.orcamo.jp/rpc/" AndAlso
                 strORCA_HOST <> "ap-proxy.glorca.orcamo.jp" AndAlso

@@ -23,96 +23,96 @@ Partial Class frmPrintFormat
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
-        Me.txtData36 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData36 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label33 = New System.Windows.Forms.Label()
-        Me.txtData35 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData35 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label34 = New System.Windows.Forms.Label()
-        Me.txtData34 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData34 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label35 = New System.Windows.Forms.Label()
-        Me.txtData33 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData33 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label36 = New System.Windows.Forms.Label()
-        Me.txtData32 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData32 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label29 = New System.Windows.Forms.Label()
-        Me.txtData31 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData31 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label30 = New System.Windows.Forms.Label()
-        Me.txtData30 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData30 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label31 = New System.Windows.Forms.Label()
-        Me.txtData29 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData29 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label32 = New System.Windows.Forms.Label()
-        Me.txtData28 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData28 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label25 = New System.Windows.Forms.Label()
-        Me.txtData27 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData27 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label26 = New System.Windows.Forms.Label()
-        Me.txtData26 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData26 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label27 = New System.Windows.Forms.Label()
-        Me.txtData25 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData25 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label28 = New System.Windows.Forms.Label()
-        Me.txtData24 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData24 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label21 = New System.Windows.Forms.Label()
-        Me.txtData23 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData23 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label22 = New System.Windows.Forms.Label()
-        Me.txtData22 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData22 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label23 = New System.Windows.Forms.Label()
-        Me.txtData21 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData21 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label24 = New System.Windows.Forms.Label()
-        Me.txtData20 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData20 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label20 = New System.Windows.Forms.Label()
-        Me.txtData19 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData19 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label19 = New System.Windows.Forms.Label()
-        Me.txtData18 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData18 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label18 = New System.Windows.Forms.Label()
-        Me.txtData17 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData17 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label17 = New System.Windows.Forms.Label()
-        Me.txtData16 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData16 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label16 = New System.Windows.Forms.Label()
-        Me.txtData15 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData15 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label15 = New System.Windows.Forms.Label()
-        Me.txtData14 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData14 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label14 = New System.Windows.Forms.Label()
-        Me.txtData13 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData13 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label13 = New System.Windows.Forms.Label()
-        Me.txtData12 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData12 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label12 = New System.Windows.Forms.Label()
-        Me.txtData11 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData11 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label11 = New System.Windows.Forms.Label()
-        Me.txtData10 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData10 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label10 = New System.Windows.Forms.Label()
-        Me.txtData09 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData09 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label9 = New System.Windows.Forms.Label()
-        Me.txtData08 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData08 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label8 = New System.Windows.Forms.Label()
-        Me.txtData07 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData07 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label7 = New System.Windows.Forms.Label()
-        Me.txtData06 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData06 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label6 = New System.Windows.Forms.Label()
-        Me.txtData05 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData05 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label5 = New System.Windows.Forms.Label()
-        Me.txtData04 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData04 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label4 = New System.Windows.Forms.Label()
-        Me.txtData03 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData03 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label3 = New System.Windows.Forms.Label()
-        Me.txtData02 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData02 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.txtData01 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData01 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.cmdSave = New System.Windows.Forms.Button()
         Me.cmdCancel = New System.Windows.Forms.Button()
         Me.cmdNew = New System.Windows.Forms.Button()
-        Me.txtData40 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData40 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label37 = New System.Windows.Forms.Label()
-        Me.txtData39 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData39 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label38 = New System.Windows.Forms.Label()
-        Me.txtData38 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData38 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label39 = New System.Windows.Forms.Label()
-        Me.txtData37 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData37 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label40 = New System.Windows.Forms.Label()
-        Me.txtData44 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData44 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label41 = New System.Windows.Forms.Label()
-        Me.txtData43 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData43 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label42 = New System.Windows.Forms.Label()
-        Me.txtData42 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData42 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label43 = New System.Windows.Forms.Label()
-        Me.txtData41 = New WakoTextBox7.WakoTextBox7()
+        Me.txtData41 = New GarrolioTextBox7.GarrolioTextBox7()
         Me.Label44 = New System.Windows.Forms.Label()
         Me.GroupBox1.SuspendLayout()
         Me.SuspendLayout()
@@ -1142,95 +1142,95 @@ Partial Class frmPrintFormat
 
     End Sub
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
-    Friend WithEvents txtData04 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData04 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents txtData03 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData03 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents txtData02 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData02 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents txtData01 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData01 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents txtData20 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData20 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label20 As System.Windows.Forms.Label
-    Friend WithEvents txtData19 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData19 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label19 As System.Windows.Forms.Label
-    Friend WithEvents txtData18 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData18 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label18 As System.Windows.Forms.Label
-    Friend WithEvents txtData17 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData17 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label17 As System.Windows.Forms.Label
-    Friend WithEvents txtData16 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData16 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label16 As System.Windows.Forms.Label
-    Friend WithEvents txtData15 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData15 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label15 As System.Windows.Forms.Label
-    Friend WithEvents txtData14 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData14 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label14 As System.Windows.Forms.Label
-    Friend WithEvents txtData13 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData13 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label13 As System.Windows.Forms.Label
-    Friend WithEvents txtData12 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData12 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label12 As System.Windows.Forms.Label
-    Friend WithEvents txtData11 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData11 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label11 As System.Windows.Forms.Label
-    Friend WithEvents txtData10 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData10 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label10 As System.Windows.Forms.Label
-    Friend WithEvents txtData09 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData09 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label9 As System.Windows.Forms.Label
-    Friend WithEvents txtData08 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData08 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents txtData07 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData07 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label7 As System.Windows.Forms.Label
-    Friend WithEvents txtData06 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData06 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents txtData05 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData05 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label5 As System.Windows.Forms.Label
-    Friend WithEvents txtData36 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData36 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label33 As System.Windows.Forms.Label
-    Friend WithEvents txtData35 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData35 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label34 As System.Windows.Forms.Label
-    Friend WithEvents txtData34 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData34 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label35 As System.Windows.Forms.Label
-    Friend WithEvents txtData33 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData33 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label36 As System.Windows.Forms.Label
-    Friend WithEvents txtData32 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData32 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label29 As System.Windows.Forms.Label
-    Friend WithEvents txtData31 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData31 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label30 As System.Windows.Forms.Label
-    Friend WithEvents txtData30 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData30 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label31 As System.Windows.Forms.Label
-    Friend WithEvents txtData29 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData29 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label32 As System.Windows.Forms.Label
-    Friend WithEvents txtData28 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData28 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label25 As System.Windows.Forms.Label
-    Friend WithEvents txtData27 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData27 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label26 As System.Windows.Forms.Label
-    Friend WithEvents txtData26 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData26 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label27 As System.Windows.Forms.Label
-    Friend WithEvents txtData25 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData25 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label28 As System.Windows.Forms.Label
-    Friend WithEvents txtData24 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData24 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label21 As System.Windows.Forms.Label
-    Friend WithEvents txtData23 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData23 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label22 As System.Windows.Forms.Label
-    Friend WithEvents txtData22 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData22 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label23 As System.Windows.Forms.Label
-    Friend WithEvents txtData21 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData21 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label24 As System.Windows.Forms.Label
     Friend WithEvents cmdSave As System.Windows.Forms.Button
     Friend WithEvents cmdCancel As System.Windows.Forms.Button
     Friend WithEvents cmdNew As System.Windows.Forms.Button
-    Friend WithEvents txtData44 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData44 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label41 As System.Windows.Forms.Label
-    Friend WithEvents txtData43 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData43 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label42 As System.Windows.Forms.Label
-    Friend WithEvents txtData42 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData42 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label43 As System.Windows.Forms.Label
-    Friend WithEvents txtData41 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData41 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label44 As System.Windows.Forms.Label
-    Friend WithEvents txtData40 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData40 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label37 As System.Windows.Forms.Label
-    Friend WithEvents txtData39 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData39 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label38 As System.Windows.Forms.Label
-    Friend WithEvents txtData38 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData38 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label39 As System.Windows.Forms.Label
-    Friend WithEvents txtData37 As WakoTextBox7.WakoTextBox7
+    Friend WithEvents txtData37 As GarrolioTextBox7.GarrolioTextBox7
     Friend WithEvents Label40 As System.Windows.Forms.Label
 End Class
