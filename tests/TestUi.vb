@@ -1,0 +1,122 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
+Imports ORCA_GairaiSeikyu_Print.basNetKyoutu7
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's forms on one UI thread, as the program does, and answers its modal dialogs the
+''' way a user would: by waiting for the dialog and clicking its buttons. Also starts the ORCA stand-in.
+''' </summary>
+Public Module TestUi
+    Private host As Form
+    Private server As OrcaStub.OrcaServer
+    Public Port As Integer
+
+    Public ReadOnly Property IniFile As String
+        Get
+            Return Path.Combine(Get_AppPath2(), Get_AppExeName2() & ".ini")
+        End Get
+    End Property
+
+    Private Sub Init()
+        If host IsNot Nothing Then Return
+        Dim ready As New ManualResetEvent(False)
+        Dim t As New Thread(Sub()
+                                host = New Form()
+                                Dim h = host.Handle
+                                ready.Set()
+                                Application.Run()
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        ready.WaitOne()
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        Port = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+        server = New OrcaStub.OrcaServer(Port, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "orca-data.xml"))
+        server.Start()
+    End Sub
+
+    Public Sub Run(a As Action)
+        Init()
+        host.Invoke(a)
+    End Sub
+
+    Public Function Run(Of T)(f As Func(Of T)) As T
+        Init()
+        Return CType(host.Invoke(f), T)
+    End Function
+
+    ''' <summary>Queues an action that may open a modal dialog (a click, a menu item).</summary>
+    Public Sub Post(a As Action)
+        Init()
+        host.BeginInvoke(a)
+    End Sub
+
+    Public Function WaitForm(pred As Func(Of Form, Boolean)) As Form
+        For i = 1 To 300
+            Dim f = Run(Function() Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso pred(x)))
+            If f IsNot Nothing Then Return f
+            Thread.Sleep(100)
+        Next
+        Throw New TimeoutException("no such form")
+    End Function
+
+    Public Function WaitDialog(Of T As Form)() As T
+        Return CType(WaitForm(Function(f) TypeOf f Is T), T)
+    End Function
+
+    ''' <summary>Waits for a message box with this caption, clicks the button and returns its text.</summary>
+    Public Function Answer(caption As String, Optional button As String = "OK") As String
+        Dim f = WaitForm(Function(x) x.GetType().Name = "MessageBoxForm" AndAlso x.Text = caption)
+        Return Run(Function()
+                       Dim strText = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                       f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
+                       Return strText
+                   End Function)
+    End Function
+
+    ''' <summary>Settings of a new user of the program: a trial started yesterday, ORCA at the stand-in.</summary>
+    Public Sub ResetIni(Optional orca As Boolean = True)
+        Init()
+        File.Delete(IniFile)
+        WritePrivateProfileString("KariPass", "FirstDay", Date.Today.AddDays(-1).ToString("yyyy/MM/dd"), IniFile)
+        If orca Then
+            WritePrivateProfileString("ORCA", "Host", "127.0.0.1", IniFile)
+            WritePrivateProfileString("ORCA", "Port", Port.ToString, IniFile)
+            WritePrivateProfileString("ORCA", "User", "ormaster", IniFile)
+            WritePrivateProfileString("ORCA", "Passwd", "ormaster123", IniFile)
+        End If
+    End Sub
+
+    ''' <summary>Starts the main form through its default instance, as the program does, and takes the trial.</summary>
+    Public Function StartMain(Optional firstStart As Action = Nothing) As frmMain
+        Dim frm As frmMain = Nothing
+        Dim loaded As Boolean = False
+        Post(Sub()
+                 frm = Global.ORCA_GairaiSeikyu_Print.My.MyProject.Forms.frmMain
+                 frm.Show()
+                 loaded = True
+             End Sub)
+        Dim kari = WaitDialog(Of frmKariPass7)()
+        Run(Sub() kari.cmdTrial.PerformClick())
+        If firstStart IsNot Nothing Then firstStart()
+        For i = 1 To 300
+            If loaded Then Return frm
+            Thread.Sleep(100)
+        Next
+        Throw New TimeoutException("main form did not load")
+    End Function
+
+    Public Sub CloseAll()
+        Run(Sub()
+                For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x IsNot host).ToList()
+                    f.Close()
+                Next
+            End Sub)
+    End Sub
+End Module
