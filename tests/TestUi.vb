@@ -57,13 +57,35 @@ Public Module TestUi
         host.BeginInvoke(a)
     End Sub
 
+    ''' <summary>Queues a user's action; the event is set when it has run to its end.</summary>
+    Public Function Begin(a As Action) As ManualResetEvent
+        Dim done As New ManualResetEvent(False)
+        Post(Sub()
+                 Try
+                     a()
+                 Finally
+                     done.Set()
+                 End Try
+             End Sub)
+        Return done
+    End Function
+
+    Public Sub Finish(done As ManualResetEvent)
+        If Not done.WaitOne(60000) Then Throw New TimeoutException("the action did not end: " & OpenForms())
+    End Sub
+
     Public Function WaitForm(pred As Func(Of Form, Boolean)) As Form
         For i = 1 To 300
             Dim f = Run(Function() Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso pred(x)))
             If f IsNot Nothing Then Return f
             Thread.Sleep(100)
         Next
-        Throw New TimeoutException("no such form")
+        Throw New TimeoutException("no such form: " & OpenForms())
+    End Function
+
+    Private Function OpenForms() As String
+        Return Run(Function() String.Join(" / ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Text & " " &
+            CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f)))))
     End Function
 
     Public Function WaitDialog(Of T As Form)() As T
@@ -96,20 +118,33 @@ Public Module TestUi
     ''' <summary>Starts the main form through its default instance, as the program does, and takes the trial.</summary>
     Public Function StartMain(Optional firstStart As Action = Nothing) As frmMain
         Dim frm As frmMain = Nothing
-        Dim loaded As Boolean = False
-        Post(Sub()
-                 frm = Global.ORCA_GairaiSeikyu_Print.My.MyProject.Forms.frmMain
-                 frm.Show()
-                 loaded = True
-             End Sub)
+        Dim done = Begin(Sub()
+                             frm = Global.ORCA_GairaiSeikyu_Print.My.MyProject.Forms.frmMain
+                             frm.Show()
+                         End Sub)
         Dim kari = WaitDialog(Of frmKariPass7)()
         Run(Sub() kari.cmdTrial.PerformClick())
         If firstStart IsNot Nothing Then firstStart()
-        For i = 1 To 300
-            If loaded Then Return frm
-            Thread.Sleep(100)
-        Next
-        Throw New TimeoutException("main form did not load")
+        Finish(done)
+        Return frm
+    End Function
+
+    ''' <summary>Searches as a user: month, department or patient number, then 検索.</summary>
+    Public Function Search(frm As frmMain, month As Integer, Optional ka As String = "01-内科", Optional code As String = "", Optional caption As String = Nothing) As String
+        Dim strText As String = Nothing
+        Dim done = Begin(Sub()
+                             frm.txtSMonth.Value = New Date(2026, month, 1)
+                             frm.cmbSKa.Text = ka
+                             frm.txtSCode.Text = code
+                             frm.cmdSearch.PerformClick()
+                         End Sub)
+        If caption IsNot Nothing Then strText = Answer(caption)
+        Finish(done)
+        Return strText
+    End Function
+
+    Public Function Cell(frm As frmMain, row As Integer, col As Integer) As String
+        Return Run(Function() CStr(frm.dgvData.Rows(row).Cells(col).Value))
     End Function
 
     Public Sub CloseAll()
