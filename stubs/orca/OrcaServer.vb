@@ -34,13 +34,11 @@ Public Class OrcaServer
     '引数：なし
     '戻値：なし
     '機能説明：http://127.0.0.1:ポート/ で待ち受け，バックグラウンドのスレッドで処理する
-    '備考：Basic認証
+    '備考：Basic認証は Do_Request で確かめる（リスナーに任せると Mono では GetContext が返らなくなることがある）
     '--------------------------------------------------------------------------------
     Public Sub Start()
         objListener = New HttpListener()
         objListener.Prefixes.Add("http://127.0.0.1:" & intPortNo & "/")
-        objListener.AuthenticationSchemes = AuthenticationSchemes.Basic
-        objListener.Realm = "ORCA"
         objListener.Start()
 
         objThread = New Thread(AddressOf Listen_Loop)
@@ -98,15 +96,21 @@ Public Class OrcaServer
     '--------------------------------------------------------------------------------
     Private Sub Do_Request(ByVal objContext As HttpListenerContext)
         Dim objRoot As XmlElement = objData.DocumentElement
-        Dim objUser As HttpListenerBasicIdentity = Nothing
+        Dim strAuth As String = objContext.Request.Headers("Authorization") & ""
+        Dim strUserPass As String = Nothing
         Dim strPath As String = objContext.Request.Url.AbsolutePath
         Dim strBody As String = ""
         Dim strXML As String = ""
         Dim objReq As New XmlDocument()
 
         'Basic認証（ユーザー・パスワード違いは 401）
-        If objContext.User IsNot Nothing Then objUser = TryCast(objContext.User.Identity, HttpListenerBasicIdentity)
-        If objUser Is Nothing OrElse objUser.Name <> objRoot.GetAttribute("user") OrElse objUser.Password <> objRoot.GetAttribute("password") Then
+        If strAuth.StartsWith("Basic ", StringComparison.OrdinalIgnoreCase) Then
+            Try
+                strUserPass = Encoding.UTF8.GetString(Convert.FromBase64String(strAuth.Substring(6).Trim))
+            Catch ex As FormatException
+            End Try
+        End If
+        If strUserPass <> objRoot.GetAttribute("user") & ":" & objRoot.GetAttribute("password") Then
             objContext.Response.StatusCode = 401
             objContext.Response.AddHeader("WWW-Authenticate", "Basic realm=""ORCA""")
             objContext.Response.Close()
