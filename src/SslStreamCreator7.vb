@@ -32,9 +32,9 @@ Public Class SslStreamCreator7
 
 		' SSLストリームの生成
 		Dim convcb As RemoteCertificateValidationCallback = New RemoteCertificateValidationCallback(AddressOf ConnectionRemoteCertificateValidationCallback)
-		' With True, closing the SslStream leaves the TcpClient's network stream open. The
-		' TcpClient itself is not returned.
-		Dim stream As SslStream = New SslStream(client.GetStream(), True, convcb)
+		' With False, closing the SslStream also closes the TcpClient's network stream, which owns
+		' the socket.
+		Dim stream As SslStream = New SslStream(client.GetStream(), False, convcb)
 		' The server certificate must match RemoteHost. A rejected certificate makes this throw
 		' AuthenticationException.
 		stream.AuthenticateAsClient(RemoteHost)

@@ -67,7 +67,6 @@ Module basORCA_API7_Get_Hospital_Infomation
 
             'レスポンスをもらう
             resData = CType(req.GetResponse(), HttpWebResponse)
-            intRtn = Write_LogData("API送信結果（医療機関取得）:", strResult)
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -82,6 +81,7 @@ Module basORCA_API7_Get_Hospital_Infomation
 
                 'レスポンスをデータテーブルに代入
                 Dim strResData As String = reStreamReader.ReadToEnd()
+                resData.Close()
 
                 '初期化
                 strHospitalAddress = ""
@@ -96,9 +96,10 @@ Module basORCA_API7_Get_Hospital_Infomation
                 strBuffer = strResData.Substring(i + strXMLType.Length + 9, 2)
                 If strBuffer = "00" Then
                     intRtn = Set_ORCA_HospitalData(strResData)
+                    strResult = "OK"
+                Else
+                    strResult = "NG"
                 End If
-
-                strResult = "OK"
             Else
                 strResult = "NG"
             End If
@@ -108,6 +109,7 @@ Module basORCA_API7_Get_Hospital_Infomation
             Exit Try
         End Try
 
+        intRtn = Write_LogData("API送信結果（医療機関取得）:", strResult)
         Return strResult
     End Function
 
@@ -164,7 +166,6 @@ Module basORCA_API7_Get_Hospital_Infomation
 
             'レスポンスをもらう
             resData = CType(req.GetResponse(), HttpWebResponse)
-            intRtn = Write_LogData("API送信結果（医療機関取得）:", strResult)
 
         Catch ex As Exception
             strResult = "ERROR"
@@ -178,6 +179,7 @@ Module basORCA_API7_Get_Hospital_Infomation
                 Dim reStreamReader As StreamReader = New StreamReader(resStream)
                 'レスポンスをデータテーブルに代入
                 Dim strResData As String = reStreamReader.ReadToEnd()
+                resData.Close()
                 '初期化
                 strHospitalAddress = ""
                 strHospitalName = ""
@@ -203,6 +205,7 @@ Module basORCA_API7_Get_Hospital_Infomation
             Exit Try
 
         End Try
+        intRtn = Write_LogData("API送信結果（医療機関取得）:", strResult)
         Return strResult
     End Function
 
@@ -251,7 +254,6 @@ Module basORCA_API7_Get_Hospital_Infomation
 
             'レスポンスをもらう
             resData = CType(req.GetResponse(), HttpWebResponse)
-            intRtn = Write_LogData("API送信結果（診療科取得）:", strResult)
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -266,13 +268,16 @@ Module basORCA_API7_Get_Hospital_Infomation
 
                 'レスポンスをデータテーブルに代入
                 Dim strResData As String = reStreamReader.ReadToEnd()
+                resData.Close()
                 strXMLType = "<Api_Result type="
                 i = strResData.IndexOf(strXMLType)
                 strBuffer = strResData.Substring(i + strXMLType.Length + 9, 2)
                 If strBuffer = "00" Then
                     intRtn = Set_ORCA_HospitalKaData(strResData)
+                    strResult = "OK"
+                Else
+                    strResult = "NG"
                 End If
-                strResult = "OK"
             Else
                 strResult = "NG"
             End If
@@ -282,6 +287,7 @@ Module basORCA_API7_Get_Hospital_Infomation
             Exit Try
         End Try
 
+        intRtn = Write_LogData("API送信結果（診療科取得）:", strResult)
         Return strResult
     End Function
 
@@ -351,6 +357,7 @@ Module basORCA_API7_Get_Hospital_Infomation
                 Dim reStreamReader As StreamReader = New StreamReader(resStream)
                 'レスポンスをデータテーブルに代入
                 Dim strResData As String = reStreamReader.ReadToEnd()
+                resData.Close()
                 strWData = strResData
                 strXMLType = "<Api_Result type="
                 i = strResData.IndexOf(strXMLType)

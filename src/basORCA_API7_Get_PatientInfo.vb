@@ -57,6 +57,7 @@ Module basORCA_API7_Get_PatientInfo
             Dim reStreamReader As StreamReader = New StreamReader(resStream, System.Text.Encoding.UTF8)
             System.Threading.Thread.Sleep(10)
             strResult = reStreamReader.ReadToEnd()
+            resData.Close()
             i = Write_LogData("API送信結果（患者取得）:" & strWCode, strResult)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -101,6 +102,7 @@ Module basORCA_API7_Get_PatientInfo
             Dim reStreamReader As StreamReader = New StreamReader(resStream, System.Text.Encoding.UTF8)
             System.Threading.Thread.Sleep(1000)
             strResult = reStreamReader.ReadToEnd()
+            resData.Close()
             i = Write_LogData("API送信結果（患者取得）:" & strWCode, strResult)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

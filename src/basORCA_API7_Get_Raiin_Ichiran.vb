@@ -81,8 +81,6 @@ Module basORCA_API7_Get_Raiin_Ichiran
 
             response = DirectCast(sendData.GetResponse(), System.Net.HttpWebResponse)
 
-            intReadCnt = Write_LogData("API送信結果（来院患者一覧）:", strResult)
-
         Catch ex As Exception
             Dim ret As DialogResult = MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return "ERROR1"
@@ -94,6 +92,7 @@ Module basORCA_API7_Get_Raiin_Ichiran
                 Dim sr As New System.IO.StreamReader(st)
 
                 strResponce = sr.ReadToEnd()
+                response.Close()
 
                 strResult_KeyString = "<Api_Result type="
                 Start_Pos = strResponce.IndexOf(strResult_KeyString)
@@ -115,6 +114,7 @@ Module basORCA_API7_Get_Raiin_Ichiran
             strResult = "ERROR2"
         End Try
 
+        intReadCnt = Write_LogData("API送信結果（来院患者一覧）:", strResult)
         Return strResult
 
     End Function
@@ -181,8 +181,6 @@ Module basORCA_API7_Get_Raiin_Ichiran
 
             response = DirectCast(sendData.GetResponse(), System.Net.HttpWebResponse)
 
-            intReadCnt = Write_LogData("API送信結果（来院患者一覧）:", strResult)
-
         Catch ex As Exception
             strResult = "ERROR"
             Return strResult
@@ -194,6 +192,7 @@ Module basORCA_API7_Get_Raiin_Ichiran
                 Dim sr As New System.IO.StreamReader(st)
 
                 strResponce = sr.ReadToEnd()
+                response.Close()
 
                 strResult_KeyString = "<Api_Result type="
                 StartPos = strResponce.IndexOf(strResult_KeyString)
@@ -214,6 +213,7 @@ Module basORCA_API7_Get_Raiin_Ichiran
             strResult = "ERROR2"
         End Try
 
+        intReadCnt = Write_LogData("API送信結果（来院患者一覧）:", strResult)
         Return strResult
 
     End Function
@@ -280,8 +280,6 @@ Module basORCA_API7_Get_Raiin_Ichiran
 
             response = DirectCast(sendData.GetResponse(), System.Net.HttpWebResponse)
 
-            intReadCnt = Write_LogData("API送信結果（来院患者一覧指定日）:", strResult)
-
         Catch ex As Exception
             Dim ret As DialogResult = MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return "ERROR1"
@@ -293,6 +291,7 @@ Module basORCA_API7_Get_Raiin_Ichiran
                 Dim sr As New System.IO.StreamReader(st)
 
                 strResponce = sr.ReadToEnd()
+                response.Close()
 
                 strResult_KeyString = "<Api_Result type="
                 Start_Pos = strResponce.IndexOf(strResult_KeyString)
@@ -314,6 +313,7 @@ Module basORCA_API7_Get_Raiin_Ichiran
             strResult = "ERROR2"
         End Try
 
+        intReadCnt = Write_LogData("API送信結果（来院患者一覧指定日）:", strResult)
         Return strResult
 
     End Function
@@ -380,8 +380,6 @@ Module basORCA_API7_Get_Raiin_Ichiran
 
             response = DirectCast(sendData.GetResponse(), System.Net.HttpWebResponse)
 
-            intReadCnt = Write_LogData("API送信結果（来院患者一覧指定日）:", strResult)
-
         Catch ex As Exception
             strResult = "ERROR"
             Return strResult
@@ -393,6 +391,7 @@ Module basORCA_API7_Get_Raiin_Ichiran
                 Dim sr As New System.IO.StreamReader(st)
 
                 strResponce = sr.ReadToEnd()
+                response.Close()
 
                 strResult_KeyString = "<Api_Result type="
                 StartPos = strResponce.IndexOf(strResult_KeyString)
@@ -413,6 +412,7 @@ Module basORCA_API7_Get_Raiin_Ichiran
             strResult = "ERROR2"
         End Try
 
+        intReadCnt = Write_LogData("API送信結果（来院患者一覧指定日）:", strResult)
         Return strResult
 
     End Function

@@ -120,9 +120,6 @@ Module basORCA_API7_Get_Syunou
 
             '*** WEBからの結果受信
             myRes = CType(myReq.GetResponse(), System.Net.HttpWebResponse)
-
-            '**LogDataに書き込み
-            intRtn = Write_LogData("API送信結果（収納取得）:", tReturnData)
         Catch ex As Exception
             ' GetResponse throws WebException for HTTP error statuses as well as connection
             ' failures, so both end here with "ERROR1".
@@ -139,6 +136,7 @@ Module basORCA_API7_Get_Syunou
 
                 ''レスポンス取得
                 Dim strResBody As String = reader.ReadToEnd()
+                myRes.Close()
 
                 strTarget = "<Api_Result type="
                 nFrom = strResBody.IndexOf(strTarget)
@@ -162,6 +160,9 @@ Module basORCA_API7_Get_Syunou
         Catch ex As Exception
             tReturnData = "ERROR2"
         End Try
+
+        '**LogDataに書き込み
+        intRtn = Write_LogData("API送信結果（収納取得）:", tReturnData)
 
         Return tReturnData
     End Function
@@ -265,6 +266,7 @@ Module basORCA_API7_Get_Syunou
                 Dim resStream As IO.Stream = myRes.GetResponseStream
                 Dim reader As New IO.StreamReader(resStream)
                 Dim retBody As String = reader.ReadToEnd()
+                myRes.Close()
                 strLog = retBody
                 strTarget = "<Api_Result type="
                 nFrom = retBody.IndexOf(strTarget)
@@ -329,8 +331,8 @@ Module basORCA_API7_Get_Syunou
 
             '繰り返し情報の初期化
             For intI = 1 To 50
-                ' Only rows 1 to 50 and columns from 1 are reset. Index 0 keeps whatever was
-                ' written to it.
+                ' Rows 1 to 50 are reset, the point columns from 1 and the self-pay columns from 0
+                ' (Oe_Etc_Number runs 0 to 10). Point column 0 is never read.
                 strSeikyu_SDay(intI) = ""                   '診療年月日（開始年月日）
                 strSeikyu_EDay(intI) = ""                   '診療年月日（終了年月日）
                 strSeikyu_Gainyu(intI) = ""                 '入外区分（１：入院、２：外来）
@@ -355,7 +357,7 @@ Module basORCA_API7_Get_Syunou
                     strSeikyu_Tensu(intI, intJ) = ""        '診療（各区分の点数）
                 Next
 
-                For intJ = 1 To 10
+                For intJ = 0 To 10
                     strSeikyu_Hokengai(intI, intJ) = ""     '自己負担（ＡＧＨＨＩＪＫＬＭＮア～テ：１１種類）
                 Next
             Next
@@ -383,7 +385,8 @@ Module basORCA_API7_Get_Syunou
                 ' names, so the first closing tag found belongs to this visit. A missing closing
                 ' tag gives a negative length, which throws and returns 0.
                 strWData1 = strWData.Substring(intStart, intEnd - intStart)
-                ' A 51st visit indexes past the arrays and throws, which ends the parse with 0.
+                ' The arrays hold 50 visits, so a 51st and later ones are not read.
+                If intR = 50 Then Exit Do
                 intR = intR + 1
                 strSeikyu_SDay(intR) = Get_XML_Key_Value(strWData1, "Perform_Date")                       '診療年月日（開始年月日）
                 strSeikyu_EDay(intR) = Get_XML_Key_Value(strWData1, "Perform_End_Date")                   '診療年月日（終了年月日）
@@ -422,7 +425,7 @@ Module basORCA_API7_Get_Syunou
 
                     ' Codes map to fixed columns in this order, not alphabetically: D00 is 9, E00
                     ' is 10, H00 is 11 and I00 is 12. Changing this order moves the values between
-                    ' columns.
+                    ' columns. Any other code goes to the unused column 0.
                     Select Case strKey
                         Case "A00"
                             intC = 1
@@ -456,6 +459,8 @@ Module basORCA_API7_Get_Syunou
                             intC = 15
                         Case "001"
                             intC = 16
+                        Case Else
+                            intC = 0
                     End Select
 
                     strTen = Get_XML_Key_Value(strWData1_1, "AC_Point").Trim

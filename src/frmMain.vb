@@ -278,8 +278,8 @@ Public Class frmMain
     '--------------------------------------------------------------------------------
     Private Sub mnuHelpAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpAbout.Click
         Dim frmwk_About As New frmAbout2()
-        frmwk_About.ShowDialog(Me)
         frmwk_About.ShowInTaskbar = False
+        frmwk_About.ShowDialog(Me)
         frmwk_About.Dispose()
     End Sub
     '--------------------------------------------------------------------------------
@@ -315,8 +315,8 @@ Public Class frmMain
     '--------------------------------------------------------------------------------
     Private Sub mnuToolOption_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuToolOption.Click
         Dim frmwk_Option As New frmOption
-        frmwk_Option.ShowDialog(Me)
         frmwk_Option.ShowInTaskbar = False
+        frmwk_Option.ShowDialog(Me)
         frmwk_Option.Dispose()
     End Sub
     '--------------------------------------------------------------------------------
@@ -328,8 +328,8 @@ Public Class frmMain
     '--------------------------------------------------------------------------------
     Private Sub mnuToolORCA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuToolORCA.Click
         Dim frmwk_Option As New frmOption_ORCA_API
-        frmwk_Option.ShowDialog(Me)
         frmwk_Option.ShowInTaskbar = False
+        frmwk_Option.ShowDialog(Me)
         frmwk_Option.Dispose()
     End Sub
     '--------------------------------------------------------------------------------
@@ -341,8 +341,8 @@ Public Class frmMain
     '--------------------------------------------------------------------------------
     Private Sub mnuToolPrintFormat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuToolPrintFormat.Click
         Dim frmwk_PrintFormat As New frmPrintFormat
-        frmwk_PrintFormat.ShowDialog(Me)
         frmwk_PrintFormat.ShowInTaskbar = False
+        frmwk_PrintFormat.ShowDialog(Me)
         frmwk_PrintFormat.Dispose()
     End Sub
 
@@ -594,6 +594,8 @@ Public Class frmMain
                 '患者情報の取得
                 If basORCA_API7_Get_Raiin_Ichiran.strRaiin_PtNum(intI1) <> strKanjaNo Then
                     intWC = Get_Patient(basORCA_API7_Get_Raiin_Ichiran.strRaiin_PtNum(intI1))
+                    '取得できなかった患者は前の患者の入金区分・発送先で出さない
+                    If intWC = -1 Then basORCA_API7_Get_PatientInfo.strORCA_Patient_Bill = ""
 
                     strKanjaNo = basORCA_API7_Get_Raiin_Ichiran.strRaiin_PtNum(intI1)
                 End If

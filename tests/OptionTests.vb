@@ -22,6 +22,14 @@ Public Class OptionTests
                 dlg.cmdGetHospital.PerformClick()
                 Assert.Equal({"1080023", "東京都港区芝浦九丁目1番2号 みなと台ビル2階", "医療法人みなと会 みなと台クリニック", "03-5555-0101"},
                              {dlg.txtHospZip.Text, dlg.txtHospAdd.Text, dlg.txtHospName.Text, dlg.txtHospTel.Text})
+            End Sub)
+        'ORCA answers an error for the hospital: the message, and the fields keep their text
+        strORCA_PORT = StartRelay(">04<", ">99<")
+        Post(Sub() dlg.cmdGetHospital.PerformClick())
+        Assert.Equal("ORCAから医療機関情報を取得できませんでした。", Answer("ORCAから取得"))
+        strORCA_PORT = Port.ToString
+        Run(Sub()
+                Assert.Equal("医療法人みなと会 みなと台クリニック", dlg.txtHospName.Text)
                 dlg.txtJihi01.Text = "診断書料"
                 dlg.txtNyukinKubun.Text = "02"
                 dlg.cmdOK.PerformClick()

@@ -17,7 +17,7 @@ Public Class SearchTests
     End Sub
 
     <Fact>
-    Public Sub MonthAndDepartmentListsEachVisitWithItsChargesAndSkipsOtherPaymentKinds()
+    Public Sub MonthAndDepartmentListsEachVisitWithItsChargesAndSkipsOtherPaymentKindsAndPatientsNotRead()
         File.Delete(Path.Combine(Get_AppPath2(), Get_AppExeName2() & ".log"))
         Search(frm, 11)
         Assert.Equal(3, Run(Function() frm.dgvData.Rows.Count))
@@ -30,6 +30,10 @@ Public Class SearchTests
         Assert.Equal({"00004", "2220033", "神奈川県横浜市港北区新横浜二丁目3番4号", "田中 誠"}, {Cell(frm, 2, 0), Cell(frm, 2, 48), Cell(frm, 2, 49), Cell(frm, 2, 50)})
         '00012 pays by another 入金区分
         Assert.Contains("入金区分不一致スキップ: 患者番号=00012,入金区分=02", File.ReadAllText(Path.Combine(Get_AppPath2(), Get_AppExeName2() & ".log")))
+        'ORCA does not give 00004's patient information: not listed with 00001's 入金区分 and address
+        basORCA_API7.strORCA_PORT = StartRelay("id=00004", "id=00099")
+        Search(frm, 11)
+        Assert.Equal({"00001", "00001"}, Run(Function() frm.dgvData.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray()))
     End Sub
 
     <Fact>

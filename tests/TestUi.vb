@@ -33,13 +33,57 @@ Public Module TestUi
         t.IsBackground = True
         t.Start()
         ready.WaitOne()
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        Port = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
+        Port = FreePort()
         server = New OrcaStub.OrcaServer(Port, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "orca-data.xml"))
         server.Start()
     End Sub
+
+    Private Function FreePort() As Integer
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        FreePort = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+    End Function
+
+    ''' <summary>
+    ''' Starts a relay to the ORCA stand-in that replaces strFrom with strTo in each request's path, query and
+    ''' body, so that the stand-in answers that other request (an unknown patient, an unknown class); returns its port.
+    ''' </summary>
+    Public Function StartRelay(strFrom As String, strTo As String) As String
+        Init()
+        Dim intRelay = FreePort()
+        Dim l As New HttpListener()
+        l.Prefixes.Add("http://127.0.0.1:" & intRelay & "/")
+        l.Start()
+        Dim t As New Thread(Sub()
+                                Do
+                                    Dim ctx = l.GetContext()
+                                    Dim req = CType(WebRequest.Create("http://127.0.0.1:" & Port & ctx.Request.Url.PathAndQuery.Replace(strFrom, strTo)), HttpWebRequest)
+                                    req.Method = ctx.Request.HttpMethod
+                                    If ctx.Request.Headers("Authorization") IsNot Nothing Then req.Headers("Authorization") = ctx.Request.Headers("Authorization")
+                                    If req.Method = "POST" Then
+                                        Dim bytBody = Text.Encoding.UTF8.GetBytes(New StreamReader(ctx.Request.InputStream).ReadToEnd().Replace(strFrom, strTo))
+                                        Using s = req.GetRequestStream()
+                                            s.Write(bytBody, 0, bytBody.Length)
+                                        End Using
+                                    End If
+                                    Dim res As HttpWebResponse
+                                    Try
+                                        res = CType(req.GetResponse(), HttpWebResponse)
+                                    Catch ex As WebException
+                                        res = CType(ex.Response, HttpWebResponse)
+                                    End Try
+                                    Using res
+                                        ctx.Response.StatusCode = CInt(res.StatusCode)
+                                        If res.Headers("WWW-Authenticate") IsNot Nothing Then ctx.Response.AddHeader("WWW-Authenticate", res.Headers("WWW-Authenticate"))
+                                        res.GetResponseStream().CopyTo(ctx.Response.OutputStream)
+                                    End Using
+                                    ctx.Response.Close()
+                                Loop
+                            End Sub) With {.IsBackground = True}
+        t.Start()
+        Return intRelay.ToString
+    End Function
 
     Public Sub Run(a As Action)
         Init()
