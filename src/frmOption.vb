@@ -13,7 +13,7 @@ Public Class frmOption
 
         '自費名称
         For I = 1 To 10
-            CType(GroupBox1.Controls.Item("txtJihi" & I.ToString("00")), TextBox).Text = strJihiName(I)
+            GroupBox1.Controls.Item("txtJihi" & I.ToString("00")).Text = strJihiName(I)
         Next I
 
         '医療機関
@@ -42,7 +42,7 @@ Public Class frmOption
 
         '自費名称
         For I = 1 To 10
-            strJihiName(I) = CType(GroupBox1.Controls.Item("txtJihi" & I.ToString("00")), TextBox).Text
+            strJihiName(I) = GroupBox1.Controls.Item("txtJihi" & I.ToString("00")).Text
         Next I
 
         '医療機関

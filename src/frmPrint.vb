@@ -291,9 +291,7 @@ Public Class frmPrint
                 strPrintData(i) = ""
             Next
 
-            ' txtPrintDay and txtSMonth must hold valid dates, or CDate throws and the catch
-            ' returns 1.
-            strPrintData(2) = Convert_Date_Wareki(CDate(frmMain.txtPrintDay.Value), 1) '発行年月日
+            strPrintData(2) = Convert_Date_Wareki(frmMain.txtPrintDay.Value, 1) '発行年月日
             strPrintData(3) = strHospZip '医療機関郵便番号
             strPrintData(4) = strHospAdd '医療機関住所
             strPrintData(5) = strHospName '医療機関名称
@@ -301,7 +299,7 @@ Public Class frmPrint
             strPrintData(10) = strTitle '件名
             strPrintData(15) = strKozaInfo '口座情報
             strPrintData(16) = strKouzaFurikaeAnnai '口座振替案内文
-            strPrintData(17) = CType(frmMain.txtComment, TextBox).Text  '摘要
+            strPrintData(17) = frmMain.txtComment.Text  '摘要
 
             With frmMain.dgvData
                 strPrintData(1) = .Rows(intWRow).Cells(0).Value.ToString.Trim       '患者番号
@@ -310,7 +308,7 @@ Public Class frmPrint
                 strPrintData(9) = .Rows(intWRow).Cells(50).Value.ToString.Trim      '住所２
                 strPrintData(11) = .Rows(intWRow).Cells(1).Value.ToString.Trim      '依頼者名
                 strWCode = .Rows(intWRow).Cells(0).Value.ToString.Trim
-                strPrintData(12) = Convert_Date_Wareki(CDate(frmMain.txtSMonth.Value), 5) + " 診療分" '年月
+                strPrintData(12) = Convert_Date_Wareki(frmMain.txtSMonth.Value, 5) + " 診療分" '年月
                 strPrintData(14) = .Rows(intWRow).Cells(7).Value.ToString.Trim      '医療機関担当者名
                 ' The first visit row fills slot 1, and rows after it fill slots 2 onward.
                 StrWDayPrintData(1, 1) = .Rows(intWRow).Cells(8).Value.ToString       '対象数

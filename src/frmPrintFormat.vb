@@ -15,7 +15,7 @@ Public Class frmPrintFormat
 
         ' Shows whatever Put_Sys_Format_First left in strPrintFormat.
         For J = 1 To 44
-            CType(GroupBox1.Controls.Item("txtData" & J.ToString("00")), TextBox).Text = strPrintFormat(J)
+            GroupBox1.Controls.Item("txtData" & J.ToString("00")).Text = strPrintFormat(J)
         Next J
 
     End Sub
@@ -34,7 +34,7 @@ Public Class frmPrintFormat
         ' Boxes are found by name in GroupBox1, so each must stay its direct child named txtData01
         ' to txtData44.
         For J = 1 To 44
-            strPrintFormat(J) = CType(GroupBox1.Controls.Item("txtData" & J.ToString("00")), TextBox).Text
+            strPrintFormat(J) = GroupBox1.Controls.Item("txtData" & J.ToString("00")).Text
         Next J
 
         I = basORCA_GairaiSeikyu_Print.Put_Sys_Format()
@@ -50,7 +50,7 @@ Public Class frmPrintFormat
         Me.Icon = frmMain.Icon
 
         For I = 1 To 44
-            CType(GroupBox1.Controls.Item("txtData" & I.ToString("00")), TextBox).Text = strPrintFormat(I)
+            GroupBox1.Controls.Item("txtData" & I.ToString("00")).Text = strPrintFormat(I)
         Next I
 
     End Sub
