@@ -146,8 +146,7 @@ Module basORCA_API7_Get_Hospital_Infomation
 
             req.Method = "POST"
             '証明書を追加する
-            Dim cert As New X509Certificate2()
-            cert = New X509Certificate2(ReadFileAsBytes(strP12FileName),
+            Dim cert As New X509Certificate2(ReadFileAsBytes(strP12FileName),
             strP12Password,
             X509KeyStorageFlags.MachineKeySet _
             Or X509KeyStorageFlags.PersistKeySet)
@@ -323,8 +322,7 @@ Module basORCA_API7_Get_Hospital_Infomation
             Dim req As HttpWebRequest = CType(WebRequest.Create(strWeb), HttpWebRequest)
             req.Method = "POST"
             '証明書を追加する
-            Dim cert As New X509Certificate2()
-            cert = New X509Certificate2(ReadFileAsBytes(strP12FileName),
+            Dim cert As New X509Certificate2(ReadFileAsBytes(strP12FileName),
             strP12Password,
             X509KeyStorageFlags.MachineKeySet _
             Or X509KeyStorageFlags.PersistKeySet)

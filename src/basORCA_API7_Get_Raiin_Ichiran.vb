@@ -82,7 +82,7 @@ Module basORCA_API7_Get_Raiin_Ichiran
             response = DirectCast(sendData.GetResponse(), System.Net.HttpWebResponse)
 
         Catch ex As Exception
-            Dim ret As DialogResult = MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return "ERROR1"
         End Try
 
@@ -162,8 +162,7 @@ Module basORCA_API7_Get_Raiin_Ichiran
 
             sendData.Method = "POST"
 
-            Dim cer1 As New System.Security.Cryptography.X509Certificates.X509Certificate2
-            cer1 = New System.Security.Cryptography.X509Certificates.X509Certificate2(ReadFileAsBytes(strP12FileName), strP12Password, System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.MachineKeySet Or System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.PersistKeySet)
+            Dim cer1 As New System.Security.Cryptography.X509Certificates.X509Certificate2(ReadFileAsBytes(strP12FileName), strP12Password, System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.MachineKeySet Or System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.PersistKeySet)
             sendData.ClientCertificates.Add(cer1)
 
             sendData.ContentType = strORCA_CONTENT_TYPE
@@ -281,7 +280,7 @@ Module basORCA_API7_Get_Raiin_Ichiran
             response = DirectCast(sendData.GetResponse(), System.Net.HttpWebResponse)
 
         Catch ex As Exception
-            Dim ret As DialogResult = MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return "ERROR1"
         End Try
 
@@ -361,8 +360,7 @@ Module basORCA_API7_Get_Raiin_Ichiran
 
             sendData.Method = "POST"
 
-            Dim cer1 As New System.Security.Cryptography.X509Certificates.X509Certificate2
-            cer1 = New System.Security.Cryptography.X509Certificates.X509Certificate2(ReadFileAsBytes(strP12FileName), strP12Password, System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.MachineKeySet Or System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.PersistKeySet)
+            Dim cer1 As New System.Security.Cryptography.X509Certificates.X509Certificate2(ReadFileAsBytes(strP12FileName), strP12Password, System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.MachineKeySet Or System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.PersistKeySet)
             sendData.ClientCertificates.Add(cer1)
 
             sendData.ContentType = strORCA_CONTENT_TYPE

@@ -60,7 +60,6 @@ Module basORCA_API7_Get_Syunou
         ' "ERROR1" after showing the exception, or "ERROR2" when the result code can't be read.
         ' Callers must check the first two characters before parsing.
         Dim tReturnData As String = ""        'API関数からの返り値
-        Dim a As String = ""
         Dim intRtn As Integer = 0
         Dim strSData As String = ""
         Dim intS As Integer = 0
@@ -173,7 +172,6 @@ Module basORCA_API7_Get_Syunou
     ''' </summary>
     Function ORCA_API_Get_Syunou_Cloud(strWCode As String, strWDate As String, strWMonth As String) As String
         Dim tReturnData As String = ""        'API関数からの返り値
-        Dim a As String = ""
         Dim intRtn As Integer = 0
         Dim strSData As String = ""
         Dim myRes As Net.HttpWebResponse = Nothing
@@ -219,11 +217,10 @@ Module basORCA_API7_Get_Syunou
             myReq.Method = "POST"
 
             'p12形式のクライアント証明書を参照する,自動的にインストールされたパスワード
-            Dim cert As New System.Security.Cryptography.X509Certificates.X509Certificate2()
             ' MachineKeySet stores the private key in the machine key store and PersistKeySet
             ' keeps it there afterwards, so the process needs access to that store. A wrong
             ' password or an unreadable file throws and returns "ERROR".
-            cert = New System.Security.Cryptography.X509Certificates.X509Certificate2(ReadFileAsBytes(strP12FileName), strP12Password, System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.MachineKeySet Or System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.PersistKeySet)
+            Dim cert As New System.Security.Cryptography.X509Certificates.X509Certificate2(ReadFileAsBytes(strP12FileName), strP12Password, System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.MachineKeySet Or System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.PersistKeySet)
             myReq.ClientCertificates.Add(cert)
 
             'ContentTypeをtext/xmlに設定
