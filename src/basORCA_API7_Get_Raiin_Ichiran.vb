@@ -162,8 +162,8 @@ Module basORCA_API7_Get_Raiin_Ichiran
 
             sendData.Method = "POST"
 
-            Dim cer1 As New System.Security.Cryptography.X509Certificates.X509Certificate2(ReadFileAsBytes(strP12FileName), strP12Password, System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.MachineKeySet Or System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.PersistKeySet)
-            sendData.ClientCertificates.Add(cer1)
+            Dim cert As New System.Security.Cryptography.X509Certificates.X509Certificate2(ReadFileAsBytes(strP12FileName), strP12Password, System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.MachineKeySet Or System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.PersistKeySet)
+            sendData.ClientCertificates.Add(cert)
 
             sendData.ContentType = strORCA_CONTENT_TYPE
             sendData.ContentLength = byteDatas.Length
@@ -360,8 +360,8 @@ Module basORCA_API7_Get_Raiin_Ichiran
 
             sendData.Method = "POST"
 
-            Dim cer1 As New System.Security.Cryptography.X509Certificates.X509Certificate2(ReadFileAsBytes(strP12FileName), strP12Password, System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.MachineKeySet Or System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.PersistKeySet)
-            sendData.ClientCertificates.Add(cer1)
+            Dim cert As New System.Security.Cryptography.X509Certificates.X509Certificate2(ReadFileAsBytes(strP12FileName), strP12Password, System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.MachineKeySet Or System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.PersistKeySet)
+            sendData.ClientCertificates.Add(cert)
 
             sendData.ContentType = strORCA_CONTENT_TYPE
             sendData.ContentLength = byteDatas.Length

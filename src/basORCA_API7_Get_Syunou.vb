@@ -13,7 +13,7 @@ Module basORCA_API7_Get_Syunou
     Dim strSyunou_Base As String = My.Resources.Syunou_Get_Base              '収納取得BODY基
     Public strSeikyu_PtNum As String = ""
     Public strSeikyu_PtName As String = ""
-    Public strSeikyu_PtKane As String = ""
+    Public strSeikyu_PtKana As String = ""
     Public strSeikyu_PtBirth As String = ""
     Public strSeikyu_PtSex As String = ""
     '診療年月分を繰り返し情報
@@ -90,7 +90,7 @@ Module basORCA_API7_Get_Syunou
             End If
 
             '送信文字コードをUTF8に設定
-            Dim jsonDataBytes As Byte() = System.Text.Encoding.UTF8.GetBytes(strSData)
+            Dim postDataBytes As Byte() = System.Text.Encoding.UTF8.GetBytes(strSData)
 
             '***POSTでAPIを呼び出す
             myReq = CType(System.Net.WebRequest.Create(strAPI), System.Net.HttpWebRequest)
@@ -98,15 +98,15 @@ Module basORCA_API7_Get_Syunou
             myReq.Method = "POST"
             'ContentTypeをtext/xmlに設定
             myReq.ContentType = strORCA_CONTENT_TYPE
-            'ContentLengthをjsonDataBytesのバイト数に設定
-            myReq.ContentLength = jsonDataBytes.Length
+            'ContentLengthをpostDataBytesのバイト数に設定
+            myReq.ContentLength = postDataBytes.Length
             'BASIC認証
             myReq.Credentials = New System.Net.NetworkCredential(strORCA_USER, strORCA_PASSWD)
 
             'サーバーに渡すストリームを取得
             Dim newStream As IO.Stream = myReq.GetRequestStream
             'サーバーにデータを送信
-            newStream.Write(jsonDataBytes, 0, jsonDataBytes.Length)
+            newStream.Write(postDataBytes, 0, postDataBytes.Length)
             ' ContentLength holds the UTF-8 byte count, where a Japanese character takes 3 bytes.
             ' Closing before that many bytes are written throws.
             newStream.Close()
@@ -208,7 +208,7 @@ Module basORCA_API7_Get_Syunou
             End If
 
             '送信文字コードをUTF8に設定
-            Dim jsonDataBytes As Byte() = System.Text.Encoding.UTF8.GetBytes(strSData)
+            Dim postDataBytes As Byte() = System.Text.Encoding.UTF8.GetBytes(strSData)
 
             '***POSTでAPIを呼び出す
             myReq = CType(System.Net.WebRequest.Create(strAPI), System.Net.HttpWebRequest)
@@ -226,8 +226,8 @@ Module basORCA_API7_Get_Syunou
             'ContentTypeをtext/xmlに設定
             myReq.ContentType = strORCA_CONTENT_TYPE
 
-            'ContentLengthをjsonDataBytesのバイト数に設定
-            myReq.ContentLength = jsonDataBytes.Length
+            'ContentLengthをpostDataBytesのバイト数に設定
+            myReq.ContentLength = postDataBytes.Length
             'BASIC認証
             myReq.Credentials = New System.Net.NetworkCredential(strORCA_USER, strORCA_PASSWD)
             'API送信情報をログファイルへ保存
@@ -236,7 +236,7 @@ Module basORCA_API7_Get_Syunou
             'サーバーに渡すストリームを取得
             Dim newStream As IO.Stream = myReq.GetRequestStream
             'サーバーにデータを送信
-            newStream.Write(jsonDataBytes, 0, jsonDataBytes.Length)
+            newStream.Write(postDataBytes, 0, postDataBytes.Length)
             ' Closing before ContentLength bytes are written throws.
             newStream.Close()
             '１秒待ち
@@ -322,7 +322,7 @@ Module basORCA_API7_Get_Syunou
             '大項目の情報初期化
             strSeikyu_PtNum = ""
             strSeikyu_PtName = ""
-            strSeikyu_PtKane = ""
+            strSeikyu_PtKana = ""
             strSeikyu_PtBirth = ""
             strSeikyu_PtSex = ""
 
@@ -365,7 +365,7 @@ Module basORCA_API7_Get_Syunou
             ' Header fields are read from the whole body, not from a single visit.
             strSeikyu_PtNum = Get_XML_Key_Value(strWData, "Patient_ID")                '患者番号
             strSeikyu_PtName = Get_XML_Key_Value(strWData, "WholeName")                '氏名
-            strSeikyu_PtKane = Get_XML_Key_Value(strWData, "WholeName_inKana")         '氏名カナ
+            strSeikyu_PtKana = Get_XML_Key_Value(strWData, "WholeName_inKana")         '氏名カナ
             strSeikyu_PtBirth = Get_XML_Key_Value(strWData, "BirthDate")               '生年月日
             strSeikyu_PtSex = Get_XML_Key_Value(strWData, "Sex")                       '性別
 

@@ -357,7 +357,7 @@ Public Class frmMain
 
         Dim intRC As Integer = 0
         Dim intWC As Integer = 0
-        Dim strURL As String = ""
+        Dim strResult As String = ""
         Dim strGetMonth As String = ""
 
         Try
@@ -371,13 +371,13 @@ Public Class frmMain
             strORCA_HOST <> "weborca.cloud.orcamo.jp") OrElse
             strORCA_HOST = "demo-weborca.cloud.orcamo.jp" Then
 
-                strURL = ORCA_API_Get_Syunou_Cloud(strWCode, "", strGetMonth)
+                strResult = ORCA_API_Get_Syunou_Cloud(strWCode, "", strGetMonth)
             Else
-                strURL = ORCA_API_Get_Syunou(strWCode, "", strGetMonth)
+                strResult = ORCA_API_Get_Syunou(strWCode, "", strGetMonth)
             End If
 
-            If strURL.Substring(0, 2) = "OK" Then
-                intRC = Set_ORCA_Syunou_Data(strURL)
+            If strResult.Substring(0, 2) = "OK" Then
+                intRC = Set_ORCA_Syunou_Data(strResult)
 
                 intWC = intRC
             Else
@@ -401,7 +401,7 @@ Public Class frmMain
     '--------------------------------------------------------------------------------
     Private Function Get_Patient(ByVal strWCode As String) As Integer
 
-        Dim strURL As String = ""
+        Dim strResult As String = ""
         Dim intBufferPoint As Integer = 0
         Dim intWC As Integer = 0
 
@@ -418,25 +418,25 @@ Public Class frmMain
                 strORCA_HOST <> "weborca.cloud.orcamo.jp") OrElse
                 strORCA_HOST = "demo-weborca.cloud.orcamo.jp" Then
 
-                strURL = ORCA_API_Get_PatientInfo_Cloud(strWCode)
+                strResult = ORCA_API_Get_PatientInfo_Cloud(strWCode)
             Else
-                strURL = ORCA_API_Get_PatientInfo(strWCode)
+                strResult = ORCA_API_Get_PatientInfo(strWCode)
             End If
 
-            If strURL.Length = 0 Then
+            If strResult.Length = 0 Then
                 intWC = -1
             Else
-                intBufferPoint = strURL.IndexOf("<Api_Result type=")
+                intBufferPoint = strResult.IndexOf("<Api_Result type=")
 
-                strResultStatus = strURL.Substring(intBufferPoint + 26, 2)
+                strResultStatus = strResult.Substring(intBufferPoint + 26, 2)
 
-                intBufferPoint = strURL.IndexOf("<Api_Result_Message type=")
-                intResultEnd = strURL.IndexOf("</Api_Result_Message>")
+                intBufferPoint = strResult.IndexOf("<Api_Result_Message type=")
+                intResultEnd = strResult.IndexOf("</Api_Result_Message>")
 
-                strResultMessage = strURL.Substring(intBufferPoint + 34, intResultEnd - intBufferPoint - 34)
+                strResultMessage = strResult.Substring(intBufferPoint + 34, intResultEnd - intBufferPoint - 34)
 
                 If strResultStatus = "00" Then
-                    intWC = Set_PatientInfo_Item(strURL)
+                    intWC = Set_PatientInfo_Item(strResult)
 
                     intWC = 0
                 Else
@@ -463,7 +463,7 @@ Public Class frmMain
     '--------------------------------------------------------------------------------
     Private Function Get_Raiin() As Integer
 
-        Dim strURL As String = ""
+        Dim strResult As String = ""
         Dim intBufferPoint As Integer = 0
         Dim intWC As Integer = 0
         Dim intRC As Integer = 0
@@ -491,14 +491,14 @@ Public Class frmMain
                 strORCA_HOST <> "weborca.cloud.orcamo.jp") OrElse
                 strORCA_HOST = "demo-weborca.cloud.orcamo.jp" Then
 
-                strURL = ORCA_API_Get_Raiin_Ichiran_Cloud(strGetMonth, strGetSinryoKa)
+                strResult = ORCA_API_Get_Raiin_Ichiran_Cloud(strGetMonth, strGetSinryoKa)
             Else
-                strURL = ORCA_API_Get_Raiin_Ichiran(strGetMonth, strGetSinryoKa)
+                strResult = ORCA_API_Get_Raiin_Ichiran(strGetMonth, strGetSinryoKa)
             End If
 
-            If strURL = "NG" Then
+            If strResult = "NG" Then
                 intWC = -1
-            ElseIf strURL = "OK" Then
+            ElseIf strResult = "OK" Then
                 intWC = 0
             End If
 
@@ -520,7 +520,7 @@ Public Class frmMain
     '--------------------------------------------------------------------------------
     Private Function Get_Raiin_Tandoku() As Integer
 
-        Dim strURL As String = ""
+        Dim strResult As String = ""
         Dim intBufferPoint As Integer = 0
         Dim intWC As Integer = 0
         Dim intRC As Integer = 0
@@ -548,14 +548,14 @@ Public Class frmMain
                 strORCA_HOST <> "weborca.cloud.orcamo.jp") OrElse
                 strORCA_HOST = "demo-weborca.cloud.orcamo.jp" Then
 
-                strURL = ORCA_API_Get_Raiin_Ichiran_Cloud(strGetMonth, strGetSinryoKa)
+                strResult = ORCA_API_Get_Raiin_Ichiran_Cloud(strGetMonth, strGetSinryoKa)
             Else
-                strURL = ORCA_API_Get_Raiin_Ichiran(strGetMonth, strGetSinryoKa)
+                strResult = ORCA_API_Get_Raiin_Ichiran(strGetMonth, strGetSinryoKa)
             End If
 
-            If strURL = "NG" Then
+            If strResult = "NG" Then
                 intWC = -1
-            ElseIf strURL = "OK" Then
+            ElseIf strResult = "OK" Then
                 intWC = 0
             End If
 
